@@ -1,0 +1,63 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents エクスポートToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 印刷用エクセル登録ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents バージョン情報ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents バージョン情報ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 終了ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 終了ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtFAX番号 As System.Windows.Forms.TextBox
+    Friend WithEvents txt携帯番号 As System.Windows.Forms.TextBox
+    Friend WithEvents txt電話番号 As System.Windows.Forms.TextBox
+    Friend WithEvents 無効データの表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmb中分類 As System.Windows.Forms.ComboBox
+    Friend WithEvents txt無効データ表示 As System.Windows.Forms.TextBox
+    Friend WithEvents コード As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 名称エクセル As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents エクセルファイル As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 無効 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvラベル印刷用ファイル As System.Windows.Forms.DataGridView
+    Friend WithEvents txtNo As System.Windows.Forms.TextBox
+    Friend WithEvents chk更新許可 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblゴミ箱 As System.Windows.Forms.Label
+    Friend WithEvents btnラベルプレビュー As System.Windows.Forms.Button
+    Friend WithEvents ラベルコード As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ラベル名称 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ラベルエクセルファイル As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ラベル列 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ラベル行 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents txt発送先 As System.Windows.Forms.TextBox
+    Friend WithEvents tpメール As System.Windows.Forms.TabPage
+    Friend WithEvents btnメール送信 As System.Windows.Forms.Button
+    Friend WithEvents txtメール本文 As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtメール宛先 As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txtメール件名 As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txt送信者メールアドレス As System.Windows.Forms.TextBox
+    Friend WithEvents txt宛先メールアドレス As System.Windows.Forms.TextBox
+    Friend WithEvents メール設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txt送信状態 As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txt件数 As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txt備考１ As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents txt備考２ As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents txtラベル備考１ As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents txtラベル備考２ As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnメモ引用 As System.Windows.Forms.Button
+    Friend WithEvents btnメモ登録 As System.Windows.Forms.Button
+    Friend WithEvents btnメールメモ引用 As System.Windows.Forms.Button
+    Friend WithEvents btnメールメモ登録 As System.Windows.Forms.Button
+
+End Class
