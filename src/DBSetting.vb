@@ -5,7 +5,7 @@ Public Class DBSetting
 
     Private Sub DBSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '保存済みの設定があれば表示する
-        If File.Exists("C:\DBSetting.xml") Then
+        If File.Exists(Path.GetFullPath("C:\DBSetting.xml")) Then
             xmlRead.XmlReader("C:\DBSetting.xml")
             txtDBLocation.Text = xmlRead.XMLDirectory
         End If

@@ -48,7 +48,7 @@ Public Class frmMailSetting
 		'XMLファイル名
 		Dim SettingFileName As String = "C:\MailSetting.xml"
 
-		If File.Exists(SettingFileName) Then
+		If File.Exists(Path.GetFullPath(SettingFileName)) Then
 			'存在する場合
 
 			Dim f As xmlRead.MailSettingClass

@@ -13,7 +13,7 @@ Partial Class frmMain
             Dim fsReg As FileStream
             Dim serializer As XmlSerializer
             Dim XMLfileName As String = "C:\RegistrationSetting.xml"
-            If File.Exists(XMLfileName) Then
+            If File.Exists(Path.GetFullPath(XMLfileName)) Then
                 serializer = New XmlSerializer(GetType(xmlRead.RegistrationClass))
                 fsReg = New FileStream(XMLfileName, FileMode.Open)
                 xmlReg = serializer.Deserialize(fsReg)
@@ -43,7 +43,7 @@ Partial Class frmMain
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '保存先データベースがあるか確認する
-        If File.Exists("C:\DBSetting.xml") Then
+        If File.Exists(Path.GetFullPath("C:\DBSetting.xml")) Then
             Try
                 Dim con As New SqlConnection()
                 xmlRead.XmlReader("C:\DBSetting.xml")

@@ -21,7 +21,7 @@ Partial Friend Class frmMain
 
         ' The settings file is read on each send, so the latest saved server, port and account are
         ' used.
-        If File.Exists("C:\MailSetting.xml") Then
+        If File.Exists(Path.GetFullPath("C:\MailSetting.xml")) Then
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(xmlRead.MailSettingClass))
             Dim iReader As New System.IO.FileStream("C:\MailSetting.xml", System.IO.FileMode.Open)
             myMail = serializer.Deserialize(iReader)
@@ -449,7 +449,7 @@ Partial Friend Class frmMain
 
             ' The contact block is appended only when the settings file exists and strSign is
             ' non-empty; each drop appends another block to the body.
-            If File.Exists("C:\MailSetting.xml") Then
+            If File.Exists(Path.GetFullPath("C:\MailSetting.xml")) Then
                 Dim serializer As New System.Xml.Serialization.XmlSerializer( _
                         GetType(xmlRead.MailSettingClass))
                 Dim iReader As New System.IO.FileStream( _

@@ -30,7 +30,7 @@ Partial Class frmMain
             dr = dt.Rows(0)
             txt送信者メールアドレス.Text = dr("メール")
             Dim str_読込場所 As String = "C:\MailSetting.xml"
-            If System.IO.File.Exists(str_読込場所) Then
+            If System.IO.File.Exists(Path.GetFullPath(str_読込場所)) Then
                 Dim MailSettingClassInstance As MailSettingClass
                 Dim fs As FileStream
                 Dim serializer As New XmlSerializer(GetType(MailSettingClass))
@@ -93,7 +93,7 @@ Partial Class frmMain
 
     Private Sub 認証コード設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 認証コード設定ToolStripMenuItem.Click
         Dim str_読込場所 As String = "C:\RegistrationSetting.xml"
-        If System.IO.File.Exists(str_読込場所) Then
+        If System.IO.File.Exists(Path.GetFullPath(str_読込場所)) Then
             Dim RegistrationClassInstance As RegistrationClass
             Dim serializer As New XmlSerializer(GetType(RegistrationClass))
             Dim fs As New FileStream(str_読込場所, FileMode.Open)

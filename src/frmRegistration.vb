@@ -8,7 +8,7 @@ Public Class frmRegistration
 
     Private Sub frmRegistration_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim str_読込場所 As String = "C:\RegistrationSetting.xml"
-        If System.IO.File.Exists(str_読込場所) Then
+        If System.IO.File.Exists(Path.GetFullPath(str_読込場所)) Then
             Dim RegistrationClassInstance As RegistrationClass
             Dim serializer As New XmlSerializer(GetType(RegistrationClass))
             Dim fs As New FileStream(str_読込場所, FileMode.Open)

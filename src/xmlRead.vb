@@ -9,7 +9,8 @@ Public Module xmlRead
     ''' strDBLocation element.
     ''' </summary>
     Public Sub XmlReader(ByVal strDirectory As String)
-        If File.Exists(strDirectory) Then
+        ' Mono maps "C:\..." (MONO_IOMAP) in File.Exists only once the path is made full.
+        If File.Exists(Path.GetFullPath(strDirectory)) Then
             Dim obj As DBLocationClass
             Dim s As New XmlSerializer(GetType(DBLocationClass))
             Dim fs As New FileStream(strDirectory, FileMode.Open)
