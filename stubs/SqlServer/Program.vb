@@ -487,11 +487,13 @@ Module Program
                 flags = flags Or &H8
             End If
             w.Write(CUShort(flags))
+            ' NOT NULL columns go as the fixed types INT4, INT8, BIT and FLT8, the others as INTN,
+            ' BITN and FLTN.
             Select Case c.Kind
-                Case "int" : w.Write(CByte(&H26)) : w.Write(CByte(4))
-                Case "bigint" : w.Write(CByte(&H26)) : w.Write(CByte(8))
-                Case "bit" : w.Write(CByte(&H68)) : w.Write(CByte(1))
-                Case "float" : w.Write(CByte(&H6D)) : w.Write(CByte(8))
+                Case "int" : If c.Nullable Then w.Write(New Byte() {&H26, 4}) Else w.Write(CByte(&H38))
+                Case "bigint" : If c.Nullable Then w.Write(New Byte() {&H26, 8}) Else w.Write(CByte(&H7F))
+                Case "bit" : If c.Nullable Then w.Write(New Byte() {&H68, 1}) Else w.Write(CByte(&H32))
+                Case "float" : If c.Nullable Then w.Write(New Byte() {&H6D, 8}) Else w.Write(CByte(&H3E))
                 Case Else : w.Write(CByte(&HE7)) : w.Write(CUShort(c.Length * 2)) : w.Write(Collation)
             End Select
             BVarChar(w, c.Name)
@@ -522,15 +524,14 @@ Module Program
             For i = 0 To columns.Count - 1
                 Dim v = row(i)
                 Dim isNull = IsDBNull(v)
+                Dim sizes As New Dictionary(Of String, Byte) From {{"int", 4}, {"bigint", 8}, {"bit", 1}, {"float", 8}}
+                If sizes.ContainsKey(columns(i).Kind) AndAlso columns(i).Nullable Then w.Write(If(isNull, CByte(0), sizes(columns(i).Kind)))
+                If isNull AndAlso columns(i).Kind <> "nvarchar" Then Continue For
                 Select Case columns(i).Kind
-                    Case "int"
-                        If isNull Then w.Write(CByte(0)) Else w.Write(CByte(4)) : w.Write(CInt(v))
-                    Case "bigint"
-                        If isNull Then w.Write(CByte(0)) Else w.Write(CByte(8)) : w.Write(CLng(v))
-                    Case "bit"
-                        If isNull Then w.Write(CByte(0)) Else w.Write(CByte(1)) : w.Write(CByte(If(CDbl(v) <> 0, 1, 0)))
-                    Case "float"
-                        If isNull Then w.Write(CByte(0)) Else w.Write(CByte(8)) : w.Write(CDbl(v))
+                    Case "int" : w.Write(CInt(v))
+                    Case "bigint" : w.Write(CLng(v))
+                    Case "bit" : w.Write(CByte(If(CDbl(v) <> 0, 1, 0)))
+                    Case "float" : w.Write(CDbl(v))
                     Case Else
                         If isNull Then
                             w.Write(CUShort(&HFFFF))
