@@ -307,6 +307,7 @@ Module Program
         Dim w As New BinaryWriter(ms)
         Dim doneToken As Byte = If(isRpc, &HFF, &HFD)
         Dim failed As Boolean = False
+        Dim saved As New Session With {.FmtOnly = session.FmtOnly, .Browse = session.Browse}
         Dim position As Integer = 0
         Dim pieces As New List(Of String)
         For Each m As Match In SetOption.Matches(sql)
@@ -333,6 +334,8 @@ Module Program
             End If
         Next
         If isRpc Then
+            ' SET options inside sp_executesql last only for that call.
+            session.FmtOnly = saved.FmtOnly : session.Browse = saved.Browse
             w.Write(CByte(&H79)) : w.Write(0)
             Done(w, &HFE, If(failed, 2, 0), 0)
         Else
