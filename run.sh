@@ -11,6 +11,11 @@ if ! dpkg -s mono-complete xvfb xauth gss-ntlmssp cups printer-driver-cups-pdf p
 fi
 dotnet build -c Release -v q -nologo stubs/SqlServer/SqlServer.vbproj
 dotnet build -c Release -v q -nologo src/part.vbproj
+dotnet build -c Release -v q -nologo stubs/Excel/Excel.vbproj
+cp stubs/Excel/bin/Release/net48/ExcelStandIn.dll src/bin/Release/net48/
+# CUPS with a PDF printer, for the print dialog and the default printer
+pgrep -x cupsd >/dev/null || cupsd
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 export MONO_IOMAP=all NTLM_USER_FILE=$top/stubs/SqlServer/ntlm_user
 sqlserver=$top/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll
 listening() { (echo > "/dev/tcp/127.0.0.1/$1") 2>/dev/null; }

@@ -162,13 +162,13 @@ Module Excel_Export
 
                     ' The book is released first, then the Workbooks collection, then Quit and the
                     ' application. Each COM reference taken above must be released before Excel
-                    ' can exit.
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+                    ' can exit; an object that is not a COM object has nothing to release.
+                    If System.Runtime.InteropServices.Marshal.IsComObject(xlBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
                     xlBook = Nothing
                 End If
 
                 If IsNothing(oBooks) = False Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(oBooks)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(oBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oBooks)
                     oBooks = Nothing
                 End If
 
@@ -176,7 +176,7 @@ Module Excel_Export
                     ' アプリケーション側の終了処理
                     ' Application 終了
                     appExcel.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(appExcel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
                     appExcel = Nothing
                 End If
 
@@ -358,12 +358,12 @@ Module Excel_Export
                     ' Book クロース
                     xlBook.Close(False)
 
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(xlBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
                     xlBook = Nothing
                 End If
 
                 If IsNothing(oBooks) = False Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(oBooks)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(oBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oBooks)
                     oBooks = Nothing
                 End If
 
@@ -371,7 +371,7 @@ Module Excel_Export
                     ' アプリケーション側の終了処理
                     ' Application 終了
                     appExcel.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(appExcel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
                     appExcel = Nothing
                 End If
                 ' オブジェクトの削除(ガーベージコレクションを明示的に呼び出す)

@@ -144,11 +144,11 @@ Partial Class frmMain
         'デフォルトのプリンタに設定する処理を追加
         If pd.ShowDialog = DialogResult.OK Then
             '指定のプリンターをデフォルトに設定する処理を追加する。
-            Dim WshSh As Type = Type.GetTypeFromProgID("WScript.Network")
             ' WScript.Network is created from its ProgID and called late-bound. SetDefaultPrinter
             ' changes the Windows default printer to the chosen name, not just this dialog's
             ' settings.
-            Dim objWshSh = Activator.CreateInstance(WshSh)
+            Dim objWshSh = CreateObject("WScript.Network")
+            Dim WshSh As Type = objWshSh.GetType()
             WshSh.InvokeMember("SetDefaultPrinter", Reflection.BindingFlags.InvokeMethod, Nothing, objWshSh, New Object() {pd.PrinterSettings.PrinterName})
             MessageBox.Show("プリンタを設定しました。")
         End If

@@ -70,7 +70,14 @@ Friend Module Ui
                 f.BeginInvoke(New MethodInvoker(Sub() f.DialogResult = answer))
             Else
                 Dim handler = If(handlers.Count > 0, handlers.Dequeue(), Sub(x As Form) x.Close())
-                f.BeginInvoke(New MethodInvoker(Sub() handler(f)))
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        handler(f)
+                                                    Catch ex As Exception
+                                                        Messages.Add("例外: " & ex.ToString())
+                                                        f.Close()
+                                                    End Try
+                                                End Sub))
             End If
         Next
     End Sub
