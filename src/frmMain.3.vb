@@ -326,6 +326,50 @@ Partial Friend Class frmMain
 #End Region
 
 
+#Region "マウスが押された時（ドラッグ元の記憶）"
+    Private Sub dgv住所一覧_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv住所一覧.MouseDown
+        mouseDownPoint = New Point(e.X, e.Y)
+    End Sub
+
+    ''' <summary>
+    ''' Remembers the pressed sheet cell (intX its column, intY its row) and its text.
+    ''' </summary>
+    Private Sub dgv用紙_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv用紙.MouseDown
+        mouseDownPoint = New Point(e.X, e.Y)
+        Dim hti As DataGridView.HitTestInfo = dgv用紙.HitTest(e.X, e.Y)
+        If hti.RowIndex >= 0 AndAlso hti.ColumnIndex >= 0 Then
+            intX = hti.ColumnIndex
+            intY = hti.RowIndex
+            strNo = CStr(dgv用紙.Item(intX, intY).Value)
+            strTextBox = "ラベル"
+        End If
+    End Sub
+
+    Private Sub txt発送先_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt発送先.MouseDown
+        mouseDownPoint = New Point(e.X, e.Y)
+        strNo = txt発送先.Text
+        strTextBox = "発送先"
+    End Sub
+
+    Private Sub cmb差出人_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmb差出人.MouseDown
+        mouseDownPoint = New Point(e.X, e.Y)
+        strNo = cmb差出人.Text
+        strTextBox = "差出人"
+    End Sub
+
+    Private Sub txtメール宛先_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtメール宛先.MouseDown
+        mouseDownPoint = New Point(e.X, e.Y)
+        strNo = txtメール宛先.Text
+        strTextBox = "メール宛先"
+    End Sub
+
+    Private Sub cmbメール送信者_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmbメール送信者.MouseDown
+        mouseDownPoint = New Point(e.X, e.Y)
+        strNo = cmbメール送信者.Text
+        strTextBox = "メール送信者"
+    End Sub
+#End Region
+
     ''' <summary>
     ''' Clearing the point on release stops a later move without a press from starting a drag.
     ''' </summary>

@@ -1,0 +1,14 @@
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        ''' <summary>
+        ''' An exception that an event handler leaves unhandled (Print and LabelPrint show theirs,
+        ''' then throw it on) keeps the program running, as Windows Forms does; under Mono the
+        ''' application framework would end the program.
+        ''' </summary>
+        Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
+            e.ExitApplication = False
+        End Sub
+    End Class
+End Namespace
