@@ -29,8 +29,13 @@ test)
   sql_port=$(free_port)
   dotnet "$sqlserver" "$sql_port" "$work/RDB.sqlite" src/RDB.sql > "$work/sqlserver.log" 2>&1 &
   pids=$!
+  smtp_port=$(free_port)
+  /usr/bin/python3 -m aiosmtpd -n -l "127.0.0.1:$smtp_port" -c aiosmtpd.handlers.Mailbox "$work/mail" > "$work/smtp.log" 2>&1 &
+  pids="$pids $!"
   trap 'kill $pids 2>/dev/null; rm -rf "$work"' EXIT
   wait_for "$sql_port"
+  wait_for "$smtp_port"
+  export ADDRESSBOOK_SMTP_PORT=$smtp_port ADDRESSBOOK_MAILBOX=$work/mail
   ADDRESSBOOK_SQLSERVER=127.0.0.1,$sql_port xvfb-run -a dotnet test tests/住所録.Tests.vbproj -c Release --no-build
   ;;
 start)
@@ -38,6 +43,10 @@ start)
   if ! listening 1433; then
     nohup dotnet "$sqlserver" 1433 run/RDB.sqlite src/RDB.sql > run/sqlserver.log 2>&1 &
     wait_for 1433
+  fi
+  if ! listening 2525; then
+    nohup /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox run/mail > run/smtp.log 2>&1 &
+    wait_for 2525
   fi
   cd run
   exec mono ../src/bin/Release/net48/住所録.exe
