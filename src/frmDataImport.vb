@@ -150,7 +150,9 @@ Public Class frmDataImport
             SQLAdpt.Update(SevenDT)
             Connection1.Close()
 
-            Me.Close()
+            ' This runs inside Load, where Close() disposes the form at once under Mono, so the
+            ' close waits until the reading loop has ended.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
         Catch ex As Exception
             Connection1.Close()
