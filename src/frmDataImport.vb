@@ -151,8 +151,8 @@ Public Class frmDataImport
             Connection1.Close()
 
             ' This runs inside Load, where Close() disposes the form at once under Mono, so the
-            ' close waits until the reading loop has ended.
-            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+            ' form closes once the reading loop has ended.
+            登録済み = True
 
         Catch ex As Exception
             Connection1.Close()
@@ -293,9 +293,12 @@ Public Class frmDataImport
         Me.Dispose()
     End Sub
 
+    Private 登録済み As Boolean
+
     Private Sub frmDataImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ＣＳＶループ()
+        If 登録済み Then Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
     End Sub
 

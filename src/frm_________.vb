@@ -496,7 +496,7 @@ Public Class frm印刷用エクセル登録
     ''' <remarks></remarks>
     Private Sub dgv印刷セル座標_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv印刷セル座標.CellClick
         ' In this grid, column index 0 is the hidden ナンバー column, and 削除座標 comes after it.
-        If dgv印刷セル座標.CurrentCell.ColumnIndex = 0 Then
+        If dgv印刷セル座標.CurrentCell.ColumnIndex = 削除座標.Index Then
             セル設定削除()
         End If
     End Sub
