@@ -2,9 +2,6 @@
 Public Class FileTests
     Private Shared ReadOnly ShiftJis As Text.Encoding = Text.Encoding.GetEncoding("Shift_JIS")
 
-    Private Shared Function FindAll(Of T As Control)(parent As Control) As IEnumerable(Of T)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is T, {CType(c, T)}, {}).Concat(FindAll(Of T)(c)))
-    End Function
 
     ''' <summary>Answers the next file dialog with a file, as a user types its path and opens it.</summary>
     Private Shared Sub ChooseFile(file As String)

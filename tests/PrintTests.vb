@@ -120,7 +120,4 @@ Public Class PrintTests
             End Sub)
     End Sub
 
-    Private Shared Function FindAll(Of T As Control)(parent As Control) As IEnumerable(Of T)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is T, {CType(c, T)}, {}).Concat(FindAll(Of T)(c)))
-    End Function
 End Class

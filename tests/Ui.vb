@@ -142,6 +142,11 @@ Friend Module Ui
         Return main
     End Function
 
+    ''' <summary>Every control of a type inside a form, such as the parts of Mono's own dialogs.</summary>
+    Public Function FindAll(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is T, {CType(c, T)}, {}).Concat(FindAll(Of T)(c)))
+    End Function
+
     ''' <summary>Calls one of a form's own event handlers, as the control's event would.</summary>
     Public Sub Raise(target As Object, handler As String, ParamArray args As Object())
         target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
