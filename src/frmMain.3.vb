@@ -474,7 +474,7 @@ Partial Friend Class frmMain
 #Region "用紙のマウスキャプチャーを処理する"
     Private Sub dgv用紙_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv用紙.MouseMove
         'マウスのボタンが押されているか調べる
-        If mouseDownPoint.IsEmpty = False Then
+        If mouseDownPoint.IsEmpty = False AndAlso e.Button = MouseButtons.Left Then
             'マウスが動いた距離を調べる
             Dim moveRect As New Rectangle( _
                 CInt(mouseDownPoint.X - System.Windows.Forms.SystemInformation.DragSize.Width / 2), _
@@ -714,7 +714,7 @@ Partial Friend Class frmMain
     ''' </summary>
     Private Sub txt発送先_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt発送先.MouseMove
         'マウスのボタンが押されているか調べる
-        If mouseDownPoint.IsEmpty = False Then
+        If mouseDownPoint.IsEmpty = False AndAlso e.Button = MouseButtons.Left Then
             'マウスが動いた距離を調べる
             Dim moveRect As New Rectangle( _
                 CInt(mouseDownPoint.X - System.Windows.Forms.SystemInformation.DragSize.Width / 2), _

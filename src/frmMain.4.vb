@@ -179,7 +179,7 @@ Partial Friend Class frmMain
     ''' </summary>
     Private Sub txtメール宛先_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtメール宛先.MouseMove
         'ドラッグする
-        If Not Me.mouseDownPoint.IsEmpty Then
+        If Not Me.mouseDownPoint.IsEmpty AndAlso e.Button = MouseButtons.Left Then
             'マウスボタンが押されたか調べる
             'necessary to verify if the mouse has moved a sufficient distance to start the drag
             Dim dragRect As Rectangle = New Rectangle(Me.mouseDownPoint.X _
@@ -380,7 +380,7 @@ Partial Friend Class frmMain
 
     Private Sub cmb差出人_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmb差出人.MouseMove
         'ドラッグする
-        If Not Me.mouseDownPoint.IsEmpty Then
+        If Not Me.mouseDownPoint.IsEmpty AndAlso e.Button = MouseButtons.Left Then
             Dim dragRect As Rectangle = New Rectangle(Me.mouseDownPoint.X _
             - (SystemInformation.DragSize.Width / 2), _
             Me.mouseDownPoint.Y - (SystemInformation.DragSize.Height / 2), _
@@ -530,7 +530,7 @@ Partial Friend Class frmMain
 
     Private Sub cmbメール送信者_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmbメール送信者.MouseMove
         'ドラッグする
-        If Not Me.mouseDownPoint.IsEmpty Then
+        If Not Me.mouseDownPoint.IsEmpty AndAlso e.Button = MouseButtons.Left Then
             Dim dragRect As Rectangle = New Rectangle(Me.mouseDownPoint.X _
             - (SystemInformation.DragSize.Width / 2), _
             Me.mouseDownPoint.Y - (SystemInformation.DragSize.Height / 2), _

@@ -70,6 +70,21 @@ Public Class DragTests
     End Sub
 
     <Fact>
+    Public Sub AMoveWithNoButtonPressedAfterAPressStartsNoDrag()
+        Run(Sub()
+                Dim no As Integer
+                Dim main = Prepare(no)
+                main.txt発送先.Text = no & ": 山田商店"
+                Raise(main, "txt発送先_MouseDown", main.txt発送先, Press(2, 2))
+                ' The move comes from a box without a window: a drag started there returns at once
+                ' instead of waiting for the mouse, and empties mouseDownPoint.
+                Raise(main, "txt発送先_MouseMove", New TextBox, New MouseEventArgs(MouseButtons.None, 0, 40, 20, 0))
+                Dim pressed = CType(GetType(frmMain).GetField("mouseDownPoint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), Point)
+                Assert.False(pressed.IsEmpty)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FieldsDroppedOnTheTrashAreCleared()
         Run(Sub()
                 Dim no As Integer
