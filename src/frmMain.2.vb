@@ -342,7 +342,7 @@ Partial Class frmMain
         dr = dtTable.Rows(0)
 
         ' Every column below except 差出人番号 must be non-null, because only that one is checked for
-        ' DBNull.
+        ' DBNull; a NULL 差出人番号 empties its box.
         txtNo.Text = dr.Item("No")
         cmb詳細大分類.Text = dr.Item("大分類")
         cmb詳細中分類.Text = dr.Item("中分類")
@@ -363,6 +363,8 @@ Partial Class frmMain
         txtメモ.Text = dr.Item("メモ")
         If Not IsDBNull(dr.Item("差出人番号")) Then
             txt差出人番号.Text = dr.Item("差出人番号")
+        Else
+            txt差出人番号.Text = ""
         End If
 
         ' Any nonzero 無効 value counts as inactive.

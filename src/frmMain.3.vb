@@ -14,10 +14,8 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        ' The record number comes from column 0 of the list's current row, not from txtNo. A row
-        ' must be selected, or CurrentRow is Nothing.
-        Dim intCurRow As Integer = dgv住所一覧.CurrentRow.Index
-        Dim intDataNo As Integer = dgv住所一覧.Item(0, intCurRow).Value
+        ' The record number is the one of the contact shown in 詳細 (txtNo), which the user edits.
+        Dim intDataNo As Integer = txtNo.Text
 
 
         Dim con As New SqlConnection

@@ -65,6 +65,11 @@ Public Class ContactTests
                 Assert.False(main.chk無効.Checked)
                 main.btn日付.PerformClick()
                 Assert.Equal(Date.Now.ToString("yyyy/MM/dd") & " " & vbCrLf & "古いメモ", main.txtメモ.Text)
+                Dim imported = AddContact("鈴木")
+                Execute("UPDATE T_住所録 SET 差出人番号 = NULL WHERE No = @p0", imported)
+                main.btn再表示.PerformClick()
+                ClickRow(main, imported)
+                Assert.Equal("", main.txt差出人番号.Text)
             End Sub)
     End Sub
 
@@ -72,7 +77,8 @@ Public Class ContactTests
     Public Sub AnEditedContactIsSaved()
         Run(Sub()
                 Reset()
-                Dim no = AddContact("山田商店", category:="仕事")
+                Dim first = AddContact("上田花子", kana:="ウエダ")
+                Dim no = AddContact("山田商店", kana:="ヤマダ", category:="仕事")
                 Dim main = StartMain()
                 ClickRow(main, no)
                 main.txt名称.Text = "山田商事"
@@ -81,8 +87,12 @@ Public Class ContactTests
                 main.btn更新.PerformClick()
                 Assert.Contains("更新完了", Messages)
                 Assert.Equal("山田商事", Query("SELECT 名称 FROM T_住所録 WHERE No = @p0", no).Rows(0)(0))
-                Assert.Equal("山田商事", main.dgv住所一覧.Rows(0).Cells("名称").Value)
+                Assert.Equal("山田商事", main.dgv住所一覧.Rows(1).Cells("名称").Value)
                 Assert.Contains("取引", CType(main.cmb大分類.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+                ' 詳細 still shows the saved contact while the refreshed list stands on its first row.
+                main.txt名称.Text = "山田商会"
+                main.btn更新.PerformClick()
+                Assert.Equal({"上田花子", "山田商会"}, Query("SELECT 名称 FROM T_住所録 WHERE No IN (@p0, @p1) ORDER BY No", first, no).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
             End Sub)
     End Sub
 
