@@ -150,8 +150,8 @@ Public Class frmDataImport
             SQLAdpt.Update(SevenDT)
             Connection1.Close()
 
-            ' This runs inside Load, where Close() disposes the form at once under Mono, so the
-            ' form closes once the reading loop has ended.
+            ' Close() here disposes the form at once under Mono (FormClosed runs Dispose) while the
+            ' reading loop still uses it, so the form closes once the loop has ended.
             登録済み = True
 
         Catch ex As Exception
@@ -262,8 +262,7 @@ Public Class frmDataImport
                     txtメモ.Text = currentRow(CInt(frmImport.cmbメモ.Text.Substring(0, frmImport.cmbメモ.Text.IndexOf(":"))))
                 End If
 
-                ' The loop runs from Load, before the form is shown. Making it visible lets the
-                ' user see the record behind the prompt.
+                ' The loop runs from Shown, so the user sees the record behind the prompt.
                 Me.Visible = True
 
                 ' Yes saves the row, No skips it, and Cancel stops reading at once. The fields are
@@ -295,7 +294,7 @@ Public Class frmDataImport
 
     Private 登録済み As Boolean
 
-    Private Sub frmDataImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDataImport_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         ＣＳＶループ()
         If 登録済み Then Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))

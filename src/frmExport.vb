@@ -107,8 +107,8 @@ Public Class frmExport
 
         ' ストリームの終了
         txt.Close()
-        ' After the loop i equals the row count with the header included, e.g. 3 entries give 4.
-        MsgBox("ＣＳＶファイルの書き出しを完了しました (" & i & "件)")
+        ' After the loop i equals the row count with the header included, so i - 1 contacts were written.
+        MsgBox("ＣＳＶファイルの書き出しを完了しました (" & (i - 1) & "件)")
 
         Me.Close()
     End Sub

@@ -73,6 +73,9 @@ Public Class FileTests
             End Sub)
     End Sub
 
+    ''' <summary>Whether データインポート was mapped on the X display at its first prompt (Mono's window record).</summary>
+    Private Shared importOnScreen As Boolean
+
     ''' <summary>Imports a CSV through frmImport with 名称 from column 0, カナ from 1 and 郵便 from 2.</summary>
     Private Shared Sub Import(main As frmMain, ParamArray lines As String())
         Dim csv = Path.Combine(Folder, "in.csv")
@@ -85,6 +88,8 @@ Public Class FileTests
                      import.cmbカナ１.SelectedIndex = 2
                      import.cmb郵便番号.SelectedIndex = 3
                      OnDialog(Sub(x)
+                                  Dim hwnd = GetType(Form).Assembly.GetType("System.Windows.Forms.Hwnd").GetMethod("ObjectFromHandle").Invoke(Nothing, {x.Handle})
+                                  importOnScreen = CBool(hwnd.GetType().GetProperty("Mapped").GetValue(hwnd))
                               End Sub)
                      import.btnインポート.PerformClick()
                      import.btn戻る.PerformClick()
@@ -100,6 +105,7 @@ Public Class FileTests
                 Dim longName = New String("長"c, 60)
                 Answer(DialogResult.Yes, DialogResult.No, DialogResult.Yes)
                 Import(main, "山田商店,ヤマダ,1234567", "鈴木,スズキ,123-4567", longName & ",ナガイ,12345678901")
+                Assert.True(importOnScreen)
                 Assert.Equal("このデータを読み込みますか？ (3件目)" & vbCrLf & vbCrLf & "(処理中止は[ｷｬﾝｾﾙ])", Messages(2))
                 Assert.Equal("読込完了", Messages.Last())
                 Dim saved = Query("SELECT 名称, カナ, 郵便, 無効 FROM T_住所録 WHERE 無効 = 0 ORDER BY No")
@@ -140,7 +146,7 @@ Public Class FileTests
                          End Sub)
                 main.エクスポートToolStripMenuItem.PerformClick()
                 Assert.EndsWith("宛名書き住所録エクスポート" & Date.Today.ToString("yyyyMMdd") & ".csv", proposed)
-                Assert.Equal({"ＣＳＶファイルの書き出しを完了しました (3件)"}, Messages)
+                Assert.Equal({"ＣＳＶファイルの書き出しを完了しました (2件)"}, Messages)
                 Dim lines = IO.File.ReadAllText(csv, ShiftJis).Split({vbCr}, StringSplitOptions.RemoveEmptyEntries)
                 Assert.Equal("大分類,中分類,小分類,名称,カナ,郵便,住所１,住所２,担当者,敬称,電話番号,携帯番号,FAX番号,メール,メモ,検索用文字列,一覧用注釈", lines(0))
                 Assert.Equal({",,,山田商店,ヤマダ,123-4567,東京都,1-1,,様,03-1111-2222,,,,,,", ",,,鈴木,スズキ,123-4567,東京都,1-1,,様,03-1111-2222,,,,,,"}, lines.Skip(1))
