@@ -26,6 +26,8 @@ Public Class FileTests
                 OnDialog(Sub(f)
                              Dim register = CType(f, frm印刷用エクセル登録)
                              Dim list = register.dgvエクセルリスト
+                             ' The 登録 caption is white here (ActiveCaptionText): its background must be dark.
+                             Assert.True(CType(register.btn登録.BackgroundImage, Bitmap).GetPixel(0, 0).GetBrightness() < 0.5)
                              ChooseFile(file)
                              register.btnエクセルファイルサーチ.PerformClick()
                              Assert.Equal(file, register.txtDirectory.Text)

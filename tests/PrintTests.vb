@@ -51,8 +51,13 @@ Public Class PrintTests
                 Assert.Equal({"宛先にデータをドラッグドロップしてください"}, Messages)
                 IO.File.Delete(file)
                 main.txt発送先.Text = recipient & ": 山田商店"
-                Assert.ThrowsAny(Of Exception)(Sub() main.btnプレビュー.PerformClick())
+                Dim thrown = Assert.ThrowsAny(Of Exception)(Sub() main.btnプレビュー.PerformClick())
                 Assert.Contains("印刷用のエクセルファイルが見つかりませんでした。", Messages(1))
+                ' What the handler throws on reaches the application, which shows it and goes on.
+                Dim unhandled As New ApplicationServices.UnhandledExceptionEventArgs(True, thrown)
+                Raise(住所録プロジェクト.My.MyProject.Application, "MyApplication_UnhandledException", Nothing, unhandled)
+                Assert.Equal(thrown.Message, Messages(2))
+                Assert.False(unhandled.ExitApplication)
                 Assert.False(Directory.Exists(Path.Combine(Folder, "printout")))
             End Sub)
     End Sub
