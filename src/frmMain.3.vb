@@ -410,6 +410,8 @@ Partial Friend Class frmMain
             ' e.X and e.Y are screen coordinates. HitTest needs client coordinates.
             mouseUPPoint = dgv用紙.PointToClient(New Point(e.X, e.Y))
             Dim hti As DataGridView.HitTestInfo = dgv用紙.HitTest(mouseUPPoint.X, mouseUPPoint.Y)
+            ' A drop outside every cell places nothing and counts no use.
+            If hti.ColumnIndex < 0 OrElse hti.RowIndex < 0 Then Exit Sub
             dgv用紙.Item(hti.ColumnIndex, hti.RowIndex).Value = dgv住所一覧.Item("No", dgv住所一覧.CurrentCell.RowIndex).Value & ": " & dgv住所一覧.Item("名称", dgv住所一覧.CurrentCell.RowIndex).Value
 
             Dim con As New SqlConnection
@@ -452,10 +454,13 @@ Partial Friend Class frmMain
             mouseUPPoint = dgv用紙.PointToClient(New Point(e.X, e.Y))
             Dim hti As DataGridView.HitTestInfo = dgv用紙.HitTest(mouseUPPoint.X, mouseUPPoint.Y)
 
-            dgv用紙.Item(hti.ColumnIndex, hti.RowIndex).Value = strNo
+            ' A cell dropped outside every cell stays where it was.
+            If hti.ColumnIndex >= 0 AndAlso hti.RowIndex >= 0 Then
+                dgv用紙.Item(hti.ColumnIndex, hti.RowIndex).Value = strNo
 
-            If hti.ColumnIndex <> intX Or hti.RowIndex <> intY Then
-                dgv用紙.Item(intX, intY).Value = Nothing
+                If hti.ColumnIndex <> intX Or hti.RowIndex <> intY Then
+                    dgv用紙.Item(intX, intY).Value = Nothing
+                End If
             End If
 
             ' The drag source is reset, so a later String drop without a new source is ignored.
@@ -558,7 +563,7 @@ Partial Friend Class frmMain
     ''' </summary>
     Private Sub btnラベルプレビュー_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnラベルプレビュー.Click
 
-        If IsNothing(dgv用紙.CurrentCell) Then
+        If IsNothing(dgv用紙.CurrentCell) OrElse IsNothing(dgvラベル印刷用ファイル.CurrentCell) Then
             MsgBox("印刷するエクセルファイルを選んでください")
             Exit Sub
         End If

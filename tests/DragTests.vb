@@ -40,6 +40,7 @@ Public Class DragTests
                 Raise(main, "txtメール宛先_DragDrop", main.txtメール宛先, Drop(contact))
                 Raise(main, "cmbメール送信者_DragDrop", main.cmbメール送信者, Drop(contact))
                 Dim cell = CellCentre(main, 1, 0)
+                Raise(main, "dgv用紙_DragDrop", main.dgv用紙, Drop(contact, main.dgv用紙, cell.Right + 2, cell.Y + 5))
                 Raise(main, "dgv用紙_DragDrop", main.dgv用紙, Drop(contact, main.dgv用紙, cell.X + 5, cell.Y + 5))
                 Assert.Equal(no & ": 山田商店", main.txt発送先.Text)
                 Assert.Equal(no & ": 山田商店", main.cmb差出人.Text)
@@ -62,6 +63,9 @@ Public Class DragTests
                 Dim main = Prepare(no)
                 main.dgv用紙(0, 0).Value = no & ": 山田商店"
                 Dim source = CellCentre(main, 0, 0), target = CellCentre(main, 1, 1)
+                Raise(main, "dgv用紙_MouseDown", main.dgv用紙, Press(source.X + 5, source.Y + 5))
+                Raise(main, "dgv用紙_DragDrop", main.dgv用紙, Drop(no & ": 山田商店", main.dgv用紙, target.Right + 2, target.Y + 5))
+                Assert.Equal(no & ": 山田商店", main.dgv用紙(0, 0).Value)
                 Raise(main, "dgv用紙_MouseDown", main.dgv用紙, Press(source.X + 5, source.Y + 5))
                 Raise(main, "dgv用紙_DragDrop", main.dgv用紙, Drop(no & ": 山田商店", main.dgv用紙, target.X + 5, target.Y + 5))
                 Assert.Equal(no & ": 山田商店", main.dgv用紙(1, 1).Value)
