@@ -314,8 +314,8 @@ Module Excel_Export
 
                             For iCount = 0 To dt.Rows.Count - 1
                                 DS3 = dt.Rows(iCount)
-                                ' Only 行 and 列 are checked here. 項目 is passed on as stored.
-                                If IsDBNull(DS3("行")) = False And IsDBNull(DS3("列")) = False Then
+                                ' Rows missing 行, 列 or 項目 are skipped, as in Print.
+                                If IsDBNull(DS3("行")) = False And IsDBNull(DS3("列")) = False And IsDBNull(DS3("項目")) = False Then
                                     ' The step per label is MaxRow rows and MaxCol columns, since
                                     ' MaxRow - MinRow + MinRow equals MaxRow. Example: a layout
                                     ' spanning rows 2 to 6 and columns B to E gives a step of 6

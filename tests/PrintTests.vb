@@ -68,7 +68,8 @@ Public Class PrintTests
                 Reset()
                 Dim first = AddContact("山田商店")
                 Dim second = AddContact("鈴木事務所")
-                AddTemplate("ラベル", 2, 3, "名称", "A", "1", "住所１", "B", "2", "備考１ラベル", "A", "2")
+                AddTemplate("ラベル", 2, 3, "名称", "A", "1", "住所１", "B", "2", "備考１ラベル", "A", "2", "", "B", "1")
+                Execute("UPDATE T_住所録エクセル座標 SET 項目 = NULL WHERE 項目 = ''")
                 Dim main = StartMain()
                 main.tp名簿.SelectedTab = main.tpマルチ印刷
                 main.dgvラベル印刷用ファイル.CurrentCell = main.dgvラベル印刷用ファイル(1, 0)
