@@ -210,8 +210,8 @@ Partial Friend Class frmMain
 
 #Region "メモ登録"
     Private Sub btnメモ引用_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnメモ引用.Click
-        frmTeikeibun.ShowDialog()
         frmTeikeibun.cmb分類.Text = "単票"
+        frmTeikeibun.ShowDialog()
     End Sub
 
     Private Sub btnメモ登録_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnメモ登録.Click
@@ -265,8 +265,8 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub btnメールメモ引用_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnメールメモ引用.Click
-        frmTeikeibun.ShowDialog()
         frmTeikeibun.cmb分類.Text = "メール"
+        frmTeikeibun.ShowDialog()
 
     End Sub
 

@@ -3,6 +3,9 @@ Imports System.Data.SqlClient
 Public Class frmTeikeibun
 
     Private Sub frmTeikeibun_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The 分類 that the メモ引用 buttons set before opening this form; binding cmb分類 below
+        ' replaces its text.
+        Dim str分類 As String = cmb分類.Text
         Try
             Dim cn As New SqlClient.SqlConnection()
             'データベース設定を取得
@@ -50,6 +53,7 @@ Public Class frmTeikeibun
                 cmbNo.Text = frmMain.txtメールNo.Text
                 cmb分類.Text = "メール"
             End If
+            If str分類 <> "" Then cmb分類.Text = str分類
         Catch ex As Exception
             MsgBox("エラー" & vbCrLf & "データベースの設定を行ってください")
         End Try
@@ -156,7 +160,12 @@ Public Class frmTeikeibun
             cb = New SqlClient.SqlCommandBuilder(da)
 
             dt = ds.Tables("J")
-            ' This throws if another user has already removed the row.
+            ' A phrase that another user has already removed is only taken off the list.
+            If dt.Rows.Count = 0 Then
+                cn.Close()
+                Call 定型文更新()
+                Exit Sub
+            End If
             dr = dt.Rows(0)
 
             Ans = MsgBox("選択されている定型文を削除してもよろしいですか", MsgBoxStyle.OkCancel, "削除確認")
@@ -197,10 +206,13 @@ Public Class frmTeikeibun
         cb = New SqlClient.SqlCommandBuilder(da)
 
         dt = ds.Tables("J")
-        dr = dt.Rows(0)
-        ' Only 定型文 is written back, because the other columns are read-only.
-        dr("定型文") = dgv定型文.Item("定型文", dgv定型文.CurrentCell.RowIndex).Value
-        da.Update(dt)
+        ' A phrase that another user has already removed has nothing to write back to.
+        If dt.Rows.Count <> 0 Then
+            dr = dt.Rows(0)
+            ' Only 定型文 is written back, because the other columns are read-only.
+            dr("定型文") = dgv定型文.Item("定型文", dgv定型文.CurrentCell.RowIndex).Value
+            da.Update(dt)
+        End If
         cn.Close()
 
     End Sub

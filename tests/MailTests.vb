@@ -106,6 +106,14 @@ Public Class MailTests
                 Assert.Equal({"メールの設定がありません" & vbCrLf & "メール設定を行ってください", "メール設定完了", "件名がありません", "メール本文がありません", "メモを追加しました"}, Messages)
                 Dim phrase = Query("SELECT No, 分類, 定型文 FROM T_住所録定型文").Rows(0)
                 Assert.Equal({CStr(recipient), "メール", "いつもの挨拶"}, {CStr(phrase(0)), CStr(phrase(1)), CStr(phrase(2))})
+                main.txt発送先.Text = recipient & ": 山田商店"
+                Dim category As String = Nothing
+                OnDialog(Sub(f)
+                             category = CType(f, frmTeikeibun).cmb分類.Text
+                             f.Close()
+                         End Sub)
+                main.btnメールメモ引用.PerformClick()
+                Assert.Equal("メール", category)
             End Sub)
     End Sub
 End Class

@@ -25,6 +25,15 @@ Public Class PhraseTests
                 main.btnメモ引用.PerformClick()
                 Assert.Equal({"いつもお世話になっております"}, phrases)
                 Assert.Equal("いつもお世話になっておりますいつもお世話になっております", main.txt印刷用メモ.Text)
+                main.txt発送先.Text = ""
+                main.txtメールNo.Text = CStr(recipient)
+                Dim category As String = Nothing
+                OnDialog(Sub(f)
+                             category = CType(f, frmTeikeibun).cmb分類.Text
+                             f.Close()
+                         End Sub)
+                main.btnメモ引用.PerformClick()
+                Assert.Equal("単票", category)
             End Sub)
     End Sub
 
@@ -51,12 +60,17 @@ Public Class PhraseTests
                                  grid.CurrentCell = grid("削除", 1)
                                  Raise(phrase, "dgv定型文_CellClick", grid, New DataGridViewCellEventArgs(grid.Columns("削除").Index, 1))
                              Next
+                             ' 三つ目 is removed by another user while it is being edited.
+                             Execute("DELETE FROM T_住所録定型文 WHERE 定型文 = '三つ目'")
+                             grid("定型文", 1).Value = "消された文"
+                             grid.CurrentCell = grid("定型文", 1)
+                             Raise(phrase, "dgv定型文_CellEndEdit", grid, New DataGridViewCellEventArgs(grid.Columns("定型文").Index, 1))
                              phrase.cmb分類.SelectedIndex = phrase.cmb分類.FindStringExact("メール")
                              Assert.Equal(0, grid.RowCount)
                              phrase.Close()
                          End Sub)
                 main.定型文編集ToolStripMenuItem.PerformClick()
-                Assert.Equal({"書き直した文", "三つ目"}, Query("SELECT 定型文 FROM T_住所録定型文 WHERE No = @p0 ORDER BY コード", no).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                Assert.Equal({"書き直した文"}, Query("SELECT 定型文 FROM T_住所録定型文 WHERE No = @p0 ORDER BY コード", no).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
                 Assert.Equal({"選択されている定型文を削除してもよろしいですか", "削除しました", "選択されている定型文を削除してもよろしいですか", "キャンセルしました"}, Messages)
             End Sub)
     End Sub
