@@ -35,7 +35,8 @@ test)
   trap 'kill $pids 2>/dev/null; rm -rf "$work"' EXIT
   wait_for "$sql_port"
   wait_for "$smtp_port"
-  export ADDRESSBOOK_SMTP_PORT=$smtp_port ADDRESSBOOK_MAILBOX=$work/mail
+  # the user's application data folder, where the mail setting lives, is the tests' own
+  export ADDRESSBOOK_SMTP_PORT=$smtp_port ADDRESSBOOK_MAILBOX=$work/mail XDG_CONFIG_HOME=$work/config
   ADDRESSBOOK_SQLSERVER=127.0.0.1,$sql_port xvfb-run -a dotnet test tests/住所録.Tests.vbproj -c Release --no-build
   ;;
 start)

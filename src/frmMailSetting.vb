@@ -17,7 +17,7 @@ Public Class frmMailSetting
             Exit Sub
         End If
 
-        Dim SettingFileName As String = "C:\MailSetting.xml"
+        Dim SettingFileName As String = xmlRead.MailSettingFile
 
         'シリアライズするオブジェクト
         Dim f As New xmlRead.MailSettingClass
@@ -46,7 +46,7 @@ Public Class frmMailSetting
 
     Private Sub frmMailSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		'XMLファイル名
-		Dim SettingFileName As String = "C:\MailSetting.xml"
+		Dim SettingFileName As String = xmlRead.MailSettingFile
 
 		If File.Exists(Path.GetFullPath(SettingFileName)) Then
 			'存在する場合
@@ -57,17 +57,15 @@ Public Class frmMailSetting
 			'オブジェクトの型を指定する
 			Dim serializer As New XmlSerializer(GetType(xmlRead.MailSettingClass))
 			'読み込むファイルを開く
-			Dim fs As New FileStream(SettingFileName, FileMode.Open)
-
-			'XMLファイルから読み込み、逆シリアル化する
-			f = DirectCast(serializer.Deserialize(fs), xmlRead.MailSettingClass)
+			Using fs As New FileStream(SettingFileName, FileMode.Open)
+				'XMLファイルから読み込み、逆シリアル化する
+				f = DirectCast(serializer.Deserialize(fs), xmlRead.MailSettingClass)
+			End Using
 			Me.txtSMTP.Text = f.strSMTP
 			Me.txtアカウント.Text = f.strAccount
 			Me.txtパスワード.Text = f.strPassWord
 			Me.txtポート番号.Text = f.strPort
 			Me.txtサイン用罫線.Text = f.strSign
-			'閉じる
-			fs.Close()
 		End If
     End Sub
 

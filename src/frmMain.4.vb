@@ -21,11 +21,11 @@ Partial Friend Class frmMain
 
         ' The settings file is read on each send, so the latest saved server, port and account are
         ' used.
-        If File.Exists(Path.GetFullPath("C:\MailSetting.xml")) Then
+        If File.Exists(Path.GetFullPath(xmlRead.MailSettingFile)) Then
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(xmlRead.MailSettingClass))
-            Dim iReader As New System.IO.FileStream("C:\MailSetting.xml", System.IO.FileMode.Open)
-            myMail = serializer.Deserialize(iReader)
-            iReader.Close()
+            Using iReader As New System.IO.FileStream(xmlRead.MailSettingFile, System.IO.FileMode.Open)
+                myMail = serializer.Deserialize(iReader)
+            End Using
         Else
             MsgBox("メールの設定がありません" & vbCrLf & "メール設定を行ってください")
             Exit Sub
@@ -449,12 +449,13 @@ Partial Friend Class frmMain
 
             ' The contact block is appended only when the settings file exists and strSign is
             ' non-empty; each drop appends another block to the body.
-            If File.Exists(Path.GetFullPath("C:\MailSetting.xml")) Then
+            If File.Exists(Path.GetFullPath(xmlRead.MailSettingFile)) Then
                 Dim serializer As New System.Xml.Serialization.XmlSerializer( _
                         GetType(xmlRead.MailSettingClass))
-                Dim iReader As New System.IO.FileStream( _
-                        "C:\MailSetting.xml", System.IO.FileMode.Open)
-                myMail = serializer.Deserialize(iReader)
+                Using iReader As New System.IO.FileStream( _
+                        xmlRead.MailSettingFile, System.IO.FileMode.Open)
+                    myMail = serializer.Deserialize(iReader)
+                End Using
 
                 Dim strAdd3 As String
                 Dim strAdd4 As String
@@ -503,8 +504,6 @@ Partial Friend Class frmMain
                     strAdd5 & vbCrLf & _
                     myMail.strSign
                 End If
-
-                iReader.Close()
             End If
 
             cn.Close()

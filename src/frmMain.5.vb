@@ -29,13 +29,13 @@ Partial Class frmMain
         If dt.Rows.Count <> 0 Then
             dr = dt.Rows(0)
             txt送信者メールアドレス.Text = dr("メール")
-            Dim str_読込場所 As String = "C:\MailSetting.xml"
+            Dim str_読込場所 As String = xmlRead.MailSettingFile
             If System.IO.File.Exists(Path.GetFullPath(str_読込場所)) Then
                 Dim MailSettingClassInstance As MailSettingClass
-                Dim fs As FileStream
                 Dim serializer As New XmlSerializer(GetType(MailSettingClass))
-                fs = New FileStream(str_読込場所, FileMode.Open)
-                MailSettingClassInstance = CType(serializer.Deserialize(fs), MailSettingClass)
+                Using fs As New FileStream(str_読込場所, FileMode.Open)
+                    MailSettingClassInstance = CType(serializer.Deserialize(fs), MailSettingClass)
+                End Using
                 Dim str郵便, strメール, str電話 As String
                 Dim str名称 As String = ""
                 If dr("名称") <> "" Then
@@ -72,7 +72,6 @@ Partial Class frmMain
                 If MailSettingClassInstance.strSign <> "" Then
                     txtメール本文.Text = txtメール本文.Text & vbCrLf & MailSettingClassInstance.strSign & vbCrLf & str名称 & vbCrLf & str郵便 & dr("住所１") & dr("住所２") & vbCrLf & str電話 & strメール & vbCrLf & MailSettingClassInstance.strSign
                 End If
-                fs.Close()
             End If
         End If
         cn.Close()

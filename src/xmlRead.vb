@@ -19,6 +19,8 @@ Public Module xmlRead
             ' entities or other files.
             settings.DtdProcessing = DtdProcessing.Prohibit
             settings.XmlResolver = Nothing
+            ' The reader closes the file too, also when the file can't be read.
+            settings.CloseInput = True
             Using xr As Global.System.Xml.XmlReader = Global.System.Xml.XmlReader.Create(fs, settings)
                 obj = s.Deserialize(xr)
             End Using
@@ -30,6 +32,11 @@ Public Module xmlRead
         End If
     End Sub
     Public XMLDirectory As String
+    ''' <summary>
+    ''' The mail settings hold the account's password, so they are kept in the user's own
+    ''' application data folder, which other users can't read and the user can write.
+    ''' </summary>
+    Public ReadOnly MailSettingFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData, Environment.SpecialFolderOption.Create), "MailSetting.xml")
     Public Class DBLocationClass
         Public strDBLocation As String
     End Class

@@ -46,6 +46,9 @@ Public Class MailTests
                          End Sub)
                 main.メール設定ToolStripMenuItem.PerformClick()
                 Assert.Equal({"127.0.0.1", "office", "secret", SmtpPort, "――――"}, shown)
+                ' The password is kept in the user's own application data folder, not in the drive's root.
+                Assert.True(File.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "MailSetting.xml")))
+                Assert.False(File.Exists(Path.Combine(Folder, "C:", "MailSetting.xml")))
             End Sub)
     End Sub
 
@@ -114,6 +117,12 @@ Public Class MailTests
                          End Sub)
                 main.btnメールメモ引用.PerformClick()
                 Assert.Equal("メール", category)
+                ' A setting file that can't be read is closed again, so it can be read or saved later.
+                IO.File.WriteAllText(xmlRead.MailSettingFile, "broken")
+                Dim contact = CType(main.dgv住所一覧.DataSource, DataTable).Rows(0)
+                Assert.ThrowsAny(Of Exception)(Sub() Raise(main, "cmbメール送信者_DragDrop", main.cmbメール送信者, New DragEventArgs(New DataObject(contact), 0, 0, 0, DragDropEffects.All, DragDropEffects.Move)))
+                Using New FileStream(xmlRead.MailSettingFile, FileMode.Open)
+                End Using
             End Sub)
     End Sub
 End Class

@@ -83,8 +83,9 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' A fresh start: closes the program's forms, empties the tables, makes the working folder with
-    ''' its "C:" folder and, unless told not to, writes C:\DBSetting.xml for the test server.
+    ''' A fresh start: closes the program's forms, empties the tables, removes the mail setting,
+    ''' makes the working folder with its "C:" folder and, unless told not to, writes
+    ''' C:\DBSetting.xml for the test server.
     ''' </summary>
     Public Sub Reset(Optional withSetting As Boolean = True)
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot uiForm).ToList()
@@ -93,6 +94,7 @@ Friend Module Ui
         answers.Clear() : handlers.Clear() : Messages.Clear()
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Path.Combine(Folder, "C:"))
+        File.Delete(xmlRead.MailSettingFile)
         Environment.CurrentDirectory = Folder
         Dim setting As New xmlRead.DBLocationClass With {.strDBLocation = Server}
         Using fs As New FileStream(Path.Combine(Folder, "C:", "DBSetting.xml"), FileMode.Create)
