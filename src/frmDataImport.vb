@@ -26,8 +26,8 @@ Public Class frmDataImport
             SQLAdpt = New SqlDataAdapter("SELECT * FROM T_住所録 as j " & _
                                         "WHERE j.名称 = @名称", _
                                         Connection1)
-            ' The check uses the untrimmed name, so a name over 50 characters is compared in full.
-            SQLAdpt.SelectCommand.Parameters.AddWithValue("@名称", txt名称.Text)
+            ' The name is cut to 50 characters as it is stored below, so a long name finds its copy.
+            SQLAdpt.SelectCommand.Parameters.AddWithValue("@名称", Strings.Left(txt名称.Text, 50))
             SQLAdpt.Fill(SevenDS, "TempDS")
             '合致データがあるか
             If SevenDS.Tables("TempDS").Rows.Count >= 1 Then

@@ -34,9 +34,6 @@ Public Class frmExport
 
         dts = New DataSet
 
-        '出力ファイル準備
-        txt = New StreamWriter(txt出力ファイル名.Text, False, System.Text.Encoding.GetEncoding(932))
-
         '出力処理
         'DataAdapterに読み込み
         Dim SQL As String = "SELECT '大分類' as 大分類, '中分類' as 中分類, '小分類' as 小分類, " & _
@@ -56,6 +53,9 @@ Public Class frmExport
 
         ' Fill opens the closed connection and closes it again afterwards.
         dta.Fill(dts, DataTableName)
+
+        '出力ファイル準備 (after Fill, so a failed read leaves no open file)
+        txt = New StreamWriter(txt出力ファイル名.Text, False, System.Text.Encoding.GetEncoding(932))
 
         ' 取得行数
         dtsLength = dts.Tables(DataTableName).Rows.Count
