@@ -128,8 +128,13 @@ Public Class frmTeikeibun
         Dim sql, Ans As String
 
         If dgv定型文.CurrentCell.ColumnIndex = 引用.Index Then
-            ' The phrase is appended with no separator, and the form closes after one quote.
-            frmMain.txt印刷用メモ.Text &= dgv定型文.Item("定型文", dgv定型文.CurrentCell.RowIndex).Value
+            ' The phrase is appended with no separator, and the form closes after one quote. A
+            ' メール phrase goes to the mail body, any other to the print memo.
+            If dgv定型文.Item("分類", dgv定型文.CurrentCell.RowIndex).Value = "メール" Then
+                frmMain.txtメール本文.Text &= dgv定型文.Item("定型文", dgv定型文.CurrentCell.RowIndex).Value
+            Else
+                frmMain.txt印刷用メモ.Text &= dgv定型文.Item("定型文", dgv定型文.CurrentCell.RowIndex).Value
+            End If
             Me.Close()
             Exit Sub
         End If

@@ -112,11 +112,14 @@ Public Class MailTests
                 main.txt発送先.Text = recipient & ": 山田商店"
                 Dim category As String = Nothing
                 OnDialog(Sub(f)
-                             category = CType(f, frmTeikeibun).cmb分類.Text
-                             f.Close()
+                             Dim phrases = CType(f, frmTeikeibun)
+                             category = phrases.cmb分類.Text
+                             phrases.dgv定型文.CurrentCell = phrases.dgv定型文("引用", 0)
+                             Raise(phrases, "dgv定型文_CellClick", phrases.dgv定型文, New DataGridViewCellEventArgs(phrases.引用.Index, 0))
                          End Sub)
                 main.btnメールメモ引用.PerformClick()
                 Assert.Equal("メール", category)
+                Assert.Equal("いつもの挨拶いつもの挨拶", main.txtメール本文.Text)
                 ' A setting file that can't be read is closed again, so it can be read or saved later.
                 IO.File.WriteAllText(xmlRead.MailSettingFile, "broken")
                 Dim contact = CType(main.dgv住所一覧.DataSource, DataTable).Rows(0)
