@@ -1,4 +1,4 @@
-''' <summary>Contacts: new (J7), detail (J4), update (J5) and the inactive view (J6).</summary>
+''' <summary>Contacts: new, detail, update and the inactive view.</summary>
 Public Class ContactTests
 
     Private Shared Sub ClickRow(main As frmMain, no As Integer)

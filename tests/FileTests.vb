@@ -1,4 +1,4 @@
-''' <summary>Print templates (J15), CSV import (J16) and CSV export (J17).</summary>
+''' <summary>Print templates, CSV import and CSV export.</summary>
 Public Class FileTests
     Private Shared ReadOnly ShiftJis As Text.Encoding = Text.Encoding.GetEncoding("Shift_JIS")
 

@@ -1,4 +1,4 @@
-''' <summary>The list (J3), the 100-entry limit with the registration code (J7, J8), clear and exit (J20).</summary>
+''' <summary>The list, the 100-entry limit with the registration code, clear and exit.</summary>
 Public Class ListTests
 
     Private Shared Function Names(main As frmMain) As String()

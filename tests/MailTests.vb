@@ -1,4 +1,4 @@
-''' <summary>The mail setting (J14) and sending through the local SMTP server (J13).</summary>
+''' <summary>The mail setting and sending through the local SMTP server.</summary>
 Public Class MailTests
     Private Shared ReadOnly SmtpPort As String = If(Environment.GetEnvironmentVariable("ADDRESSBOOK_SMTP_PORT"), "2525")
     Private Shared ReadOnly Mailbox As String = If(Environment.GetEnvironmentVariable("ADDRESSBOOK_MAILBOX"), "")

@@ -1,4 +1,4 @@
-''' <summary>Print memo phrases (J10) and phrase editing (J11).</summary>
+''' <summary>Print memo phrases and phrase editing.</summary>
 Public Class PhraseTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Printing through the Excel stand-in (J9, J12, J15) and the default printer (J18).</summary>
+''' <summary>Printing through the Excel stand-in and the default printer.</summary>
 Public Class PrintTests
 
     ''' <summary>A template file and its row in T_住所録エクセルファイル, with cells as 項目, 列, 行.</summary>

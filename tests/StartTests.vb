@@ -1,4 +1,4 @@
-''' <summary>The start, the database setting, the import screen and the version (J1, J2, J16, J19).</summary>
+''' <summary>The start, the database setting, the import screen and the version.</summary>
 Public Class StartTests
 
     <Fact>
