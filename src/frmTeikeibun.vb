@@ -174,8 +174,7 @@ Public Class frmTeikeibun
             dr = dt.Rows(0)
 
             Ans = MsgBox("選択されている定型文を削除してもよろしいですか", MsgBoxStyle.OkCancel, "削除確認")
-            ' The OK button returns 1.
-            If Ans = 1 Then
+            If Ans = vbOK Then
                 dr.Delete()
                 da.Update(dt)
                 MsgBox("削除しました")
