@@ -38,7 +38,6 @@ Module Excel_Export
 
             Dim dt As DataTable
             Dim sql As String
-            Dim strWhere As String = ""
 
             '//---------------------------------------
             '// XMLファイルからDB接続文字列を取得
@@ -202,7 +201,6 @@ Module Excel_Export
 
             Dim dt As DataTable
             Dim sql As String
-            Dim strWhere As String = ""
             Dim iCount As Integer
 
             '//---------------------------------------
@@ -398,7 +396,6 @@ Module Excel_Export
 
             Dim dt As DataTable
             Dim sql As String
-            Dim strWhere As String = ""
 
             '//---------------------------------------
             '// XMLファイルからDB接続文字列を取得

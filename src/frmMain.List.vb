@@ -328,7 +328,6 @@ Partial Class frmMain
         xmlRead.XmlReader("C:\DBSetting.xml")
         cn.ConnectionString = "Data Source=" + xmlRead.XMLDirectory + ";Initial Catalog=RDB;Integrated Security=true"
 
-        Dim strToday As String = ""
         ' intNo is an Integer, so only digits are added to the SQL text.
         Dim strSql As String = "SELECT * FROM T_住所録 as j WHERE j.No = " & intNo
         Dim da As SqlDataAdapter = New SqlDataAdapter(strSql, cn)

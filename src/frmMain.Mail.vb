@@ -138,7 +138,6 @@ Partial Friend Class frmMain
             ' C:\DBSetting.xml; the database is RDB with Windows authentication.
             cn.ConnectionString = "Data Source=" & XMLDirectory & _
                                 ";Initial Catalog=RDB;Integrated Security=true"
-            Dim sqlWhere As String = ""
             sql = "SELECT * FROM T_住所録 as j WHERE j.No = @No"
             da = New SqlClient.SqlDataAdapter(sql, cn)
             ' The No is passed as a parameter, not pasted into the SQL text.
@@ -346,7 +345,6 @@ Partial Friend Class frmMain
             xmlRead.XmlReader("C:\DBSetting.xml")
             cn.ConnectionString = "Data Source=" & XMLDirectory & _
                                 ";Initial Catalog=RDB;Integrated Security=true"
-            Dim sqlWhere As String = ""
             sql = "SELECT * FROM T_住所録 as j WHERE j.No = @No"
             da = New SqlClient.SqlDataAdapter(sql, cn)
             da.SelectCommand.Parameters.AddWithValue("@No", Me.dgv住所一覧.Item("No", dgv住所一覧.CurrentCell.RowIndex).Value())
@@ -429,7 +427,6 @@ Partial Friend Class frmMain
             xmlRead.XmlReader("C:\DBSetting.xml")
             cn.ConnectionString = "Data Source=" & XMLDirectory & _
                                 ";Initial Catalog=RDB;Integrated Security=true"
-            Dim sqlWhere As String = ""
             sql = "SELECT * FROM T_住所録 as j WHERE j.No = @No"
             da = New SqlClient.SqlDataAdapter(sql, cn)
             da.SelectCommand.Parameters.AddWithValue("@No", Me.dgv住所一覧.Item("No", dgv住所一覧.CurrentCell.RowIndex).Value())

@@ -26,7 +26,6 @@ Partial Friend Class frmMain
                                ";Initial Catalog=RDB;Integrated Security=true"
 
 
-        Dim sqlStr As String = ""
         Dim sqlSelect As String = "SELECT * FROM T_住所録 as j WHERE j.No = @No"
 
         Dim dAdapter As New SqlDataAdapter(sqlSelect, con)
@@ -289,7 +288,6 @@ Partial Friend Class frmMain
             Dim dr As DataRow
             Dim rowIndex As Integer
             Dim hti As DataGridView.HitTestInfo
-            Dim _dt2 As DataTable
             If moveRect.Contains(e.X, e.Y) = False Then
                 senderGrid = CType(sender, DataGridView)
 
@@ -308,8 +306,6 @@ Partial Friend Class frmMain
 
                 '擬似的な行を作成する(DataRow)DBから取得
                 dr = _dt.Rows(rowIndex)
-
-                _dt2 = senderGrid.DataSource
 
                 ' DoDragDrop blocks until the drop ends, so the reset below runs only afterward.
                 dde = senderGrid.DoDragDrop(dr, (DragDropEffects.All Or DragDropEffects.Link))
@@ -393,20 +389,9 @@ Partial Friend Class frmMain
 
 #Region "各他コントロールを用紙にドロップ:Drop"    '他処理へ
     Private Sub dgv用紙_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgv用紙.DragDrop
-        Dim dgv As DataGridView
-        Dim xx, yy As Integer
-
         ' For a DataRow, the cell text comes from the list's current row, not from the dragged
         ' DataRow. The current cell must therefore be on the dragged record.
         If e.Data.GetDataPresent(GetType(DataRow)) Then
-            dgv = CType(sender, DataGridView)
-            ' DataBoundのときは、テーブルと行を取得する
-            Dim bsrc As DataTable = CType(dgv.DataSource, DataTable)
-            Dim drv As DataRow = CType(e.Data.GetData(GetType(DataRow)), DataRow)
-
-            xx = mouseDownPoint.X()
-            yy = mouseDownPoint.Y()
-
             ' e.X and e.Y are screen coordinates. HitTest needs client coordinates.
             mouseUPPoint = dgv用紙.PointToClient(New Point(e.X, e.Y))
             Dim hti As DataGridView.HitTestInfo = dgv用紙.HitTest(mouseUPPoint.X, mouseUPPoint.Y)
@@ -420,7 +405,6 @@ Partial Friend Class frmMain
                                ";Initial Catalog=RDB;Integrated Security=true"
 
 
-            Dim sqlStr As String = ""
             Dim sqlSelect As String = "SELECT * FROM T_住所録 as j WHERE j.No = @No"
 
             Dim dAdapter As New SqlDataAdapter(sqlSelect, con)
@@ -448,9 +432,6 @@ Partial Friend Class frmMain
             con.Close()
 
         ElseIf e.Data.GetDataPresent(GetType(String)) And strNo <> Nothing Then
-            Dim txt As DataGridView
-            txt = CType(sender, DataGridView)
-
             mouseUPPoint = dgv用紙.PointToClient(New Point(e.X, e.Y))
             Dim hti As DataGridView.HitTestInfo = dgv用紙.HitTest(mouseUPPoint.X, mouseUPPoint.Y)
 
@@ -609,7 +590,6 @@ Partial Friend Class frmMain
                                ";Initial Catalog=RDB;Integrated Security=true"
 
 
-            Dim sqlStr As String = ""
             Dim sqlSelect As String = "SELECT * FROM T_住所録 as j WHERE j.No = @No"
 
             Dim dAdapter As New SqlDataAdapter(sqlSelect, con)
@@ -652,11 +632,11 @@ Partial Friend Class frmMain
                 SystemInformation.DragSize.Width, _
                 SystemInformation.DragSize.Height)
             Dim dde As DragDropEffects
-            Dim senderGrid As TextBox
+            Dim senderBox As TextBox
             If moveRect.Contains(e.X, e.Y) = False AndAlso strNo <> Nothing Then
-                senderGrid = CType(sender, TextBox)
+                senderBox = CType(sender, TextBox)
                 dde = _
-                senderGrid.DoDragDrop(cmb差出人.Text, _
+                senderBox.DoDragDrop(cmb差出人.Text, _
                     (DragDropEffects.All Or DragDropEffects.Link))
                 'ドラッグ終了後
                 mouseDownPoint = Point.Empty
@@ -695,7 +675,6 @@ Partial Friend Class frmMain
             con.ConnectionString = "Data Source=" & xmlRead.XMLDirectory & _
                                ";Initial Catalog=RDB;Integrated Security=true"
 
-            Dim sqlStr As String = ""
             Dim sqlSelect As String = "SELECT * FROM T_住所録 as j WHERE j.No = @No"
             Dim dAdapter As New SqlDataAdapter(sqlSelect, con)
             dAdapter.SelectCommand.Parameters.AddWithValue("@No", dgv住所一覧.Item("No", dgv住所一覧.CurrentCell.RowIndex).Value)
@@ -725,11 +704,11 @@ Partial Friend Class frmMain
                 SystemInformation.DragSize.Width, _
                 SystemInformation.DragSize.Height)
             Dim dde As DragDropEffects
-            Dim senderGrid As TextBox
+            Dim senderBox As TextBox
             If moveRect.Contains(e.X, e.Y) = False AndAlso strNo <> Nothing Then
-                senderGrid = CType(sender, TextBox)
+                senderBox = CType(sender, TextBox)
                 dde = _
-                senderGrid.DoDragDrop(txt発送先.Text, _
+                senderBox.DoDragDrop(txt発送先.Text, _
                     (DragDropEffects.All Or DragDropEffects.Link))
                 'ドラッグ終了後
                 mouseDownPoint = Point.Empty

@@ -17,7 +17,6 @@ Public Class frmTeikeibun
             Dim ds As DataSet
             Dim sql As String
 
-            Dim str As String = ""
             'No
             sql = "SELECT '(すべて)' as No UNION SELECT CAST(j.No as VARCHAR) FROM T_住所録定型文 as j GROUP BY j.No"
             ' UNION drops duplicates and puts the "(すべて)" row in the same list as the numbers. The
@@ -73,7 +72,6 @@ Public Class frmTeikeibun
         Dim ds As DataSet
         Dim sql As String
 
-        Dim str As String = ""
         sql = "SELECT * FROM T_住所録定型文 as j"
 
         If cmbNo.Text = "(すべて)" Then
@@ -152,7 +150,6 @@ Public Class frmTeikeibun
             Dim dr As DataRow
             Dim dt As DataTable
 
-            Dim str As String = ""
             sql = "SELECT * FROM T_住所録定型文 as j WHERE j.コード = @code"
 
             da = New SqlClient.SqlDataAdapter(sql, cn)
@@ -200,7 +197,6 @@ Public Class frmTeikeibun
         Dim dr As DataRow
         Dim dt As DataTable
 
-        Dim str As String = ""
         sql = "SELECT * FROM T_住所録定型文 as j WHERE j.コード = @code"
 
         da = New SqlClient.SqlDataAdapter(sql, cn)
