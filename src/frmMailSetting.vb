@@ -29,6 +29,7 @@ Public Class frmMailSetting
 
         'シリアライザを作成します
 		Dim serializer As New XmlSerializer(GetType(xmlRead.MailSettingClass))
+		Directory.CreateDirectory(Path.GetDirectoryName(SettingFileName))
         '書き込むファイルが既に存在している場合は、FileModeに
         'FileMode.Createを指定する
 		File.Delete(SettingFileName)

@@ -37,6 +37,10 @@ Public Class MailTests
                          End Sub)
                 main.メール設定ToolStripMenuItem.PerformClick()
                 Assert.Equal({"アカウントが設定されていません", "SMTPが設定されていません"}, Messages)
+                ' A new user has no application data folder yet; run.sh gives the tests one of their own.
+                Dim dataFolder = Path.GetDirectoryName(xmlRead.MailSettingFile)
+                Assert.StartsWith(Environment.GetEnvironmentVariable("XDG_CONFIG_HOME"), dataFolder)
+                If Directory.Exists(dataFolder) Then Directory.Delete(dataFolder, True)
                 SaveSetting(main, "――――")
                 Dim shown As String() = Nothing
                 OnDialog(Sub(f)
